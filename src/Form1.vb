@@ -575,7 +575,7 @@ Public Class Form1
     End Sub
     Private Sub Savetxt_Click(sender As Object, e As EventArgs) Handles Savetxt.Click
         If PassBox.Text IsNot Nothing Then
-            If PassBox.Text.Length > 8 Then
+            If PassBox.Text.Length >= 8 Then
                 Using saveDialog As New SaveFileDialog()
                     saveDialog.Title = "Passwort speichern unter..."
                     saveDialog.Filter = "Textdatei (*.txt)|*.txt|Alle Dateien (*.*)|*.*"

@@ -1,0 +1,3 @@
+Public Class UpdateProgressForm
+
+End Class
