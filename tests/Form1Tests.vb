@@ -13,8 +13,12 @@ Public Class Form1Tests
 
     Private ReadOnly Settings As Global.MagicKey.My.MySettings = Global.MagicKey.My.MySettings.Default
 
+    ' Each test starts as a new user, with no saved options.
     Public Sub New()
-        Settings.Reset()
+        For Each config As String In Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "user.config", SearchOption.AllDirectories)
+            If config.Contains("MagicKey.Tests") Then File.Delete(config)
+        Next
+        Settings.Reload()
     End Sub
 
     ' Shows a new Form1 and waits until its update check at start has answered in InfoLabel.
@@ -101,6 +105,9 @@ Public Class Form1Tests
         Assert.True(form.CheckBox2.Checked)
         Assert.False(form.CheckBox1.Checked)
         Assert.Equal("16", form.LengthBox.SelectedItem)
+        ' The special-character sets, never changed, survive the save.
+        form.SpecialBox1.Checked = True
+        Assert.Equal("Sonderzeichen aktiviert: +-=.:;@", form.InfoLabel.Text)
         form.Close()
     End Sub
 

@@ -99,26 +99,20 @@ Namespace My
             End Set
         End Property
 
-        <Global.System.Configuration.UserScopedSettingAttribute(),
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
          Global.System.Configuration.DefaultSettingValueAttribute("!?#$%*/")>
-        Public Property SpecialChar1() As String
+        Public ReadOnly Property SpecialChar1() As String
             Get
                 Return CType(Me("SpecialChar1"), String)
             End Get
-            Set
-                Me("SpecialChar1") = Value
-            End Set
         End Property
 
-        <Global.System.Configuration.UserScopedSettingAttribute(),
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
          Global.System.Configuration.DefaultSettingValueAttribute("+-=.:;@")>
-        Public Property SpecialChar2() As String
+        Public ReadOnly Property SpecialChar2() As String
             Get
                 Return CType(Me("SpecialChar2"), String)
             End Get
-            Set
-                Me("SpecialChar2") = Value
-            End Set
         End Property
 
     End Class
