@@ -15,7 +15,7 @@ Public Class Form1Tests
 
     ' Each test starts as a new user, with no saved options.
     Public Sub New()
-        For Each config As String In Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "user.config", SearchOption.AllDirectories)
+        For Each config As String In Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData, Environment.SpecialFolderOption.Create), "user.config", SearchOption.AllDirectories)
             If config.Contains("MagicKey.Tests") Then File.Delete(config)
         Next
         Settings.Reload()
