@@ -128,7 +128,9 @@ Public Class Form1
                 processedImageBitmap = newProcessedBitmap
 
                 ' Das Originalbild im ImagePanel und das graustufige Bild im DragPanel anzeigen
+                Dim oldImage As Image = ImagePanel.BackgroundImage
                 ImagePanel.BackgroundImage = Image.FromFile(lastImagePath)
+                oldImage?.Dispose() ' Vorheriges Originalbild freigeben
                 ImagePanel.BackgroundImageLayout = ImageLayout.Zoom ' Stellt sicher, dass es ins 256x256 Feld passt
                 DragPanel.BackgroundImage = processedImageBitmap
                 DragPanel.BackgroundImageLayout = ImageLayout.Zoom ' Stellt sicher, dass das graue Bild ins 256x256 Feld passt
@@ -311,8 +313,10 @@ Public Class Form1
                 End If
             Next
 
-            ' Return a clone of the processed bitmap
-            Return CType(processedBitmap.Clone(), Bitmap)
+            ' Return a clone of the processed bitmap and free the working one
+            Dim clonedBitmap As Bitmap = CType(processedBitmap.Clone(), Bitmap)
+            processedBitmap.Dispose()
+            Return clonedBitmap
         End Using
     End Function
 
@@ -574,7 +578,7 @@ Public Class Form1
         End If
     End Sub
     Private Sub Savetxt_Click(sender As Object, e As EventArgs) Handles Savetxt.Click
-        If PassBox.Text IsNot Nothing Then
+        If PassBox.Text <> "" Then
             If PassBox.Text.Length >= 8 Then
                 Using saveDialog As New SaveFileDialog()
                     saveDialog.Title = "Passwort speichern unter..."
@@ -688,7 +692,7 @@ Public Class Form1
     Private Sub CbGenerateBlock_CheckStateChanged(sender As Object, e As EventArgs) Handles CbGenerateBlock.CheckStateChanged
         If CbGenerateBlock.Checked Then
             Settings.Block = True
-            Settings.BlockFinal = 2
+            Settings.BlockFinal = BoxLength
             Block.Enabled = True ' Aktivieren der BlockBox
             InfoLabel.Text = "Blocklänge aktiviert" & Settings.BlockFinal
         Else

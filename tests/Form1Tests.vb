@@ -145,6 +145,10 @@ Public Class Form1Tests
         form.CbGenerateBlock.Checked = True
         form.Block.SelectedIndex = 1
         Assert.Equal(5, Generate(form).Length)
+        ' Ticking the block again, as a click does, keeps the chosen size.
+        form.CbGenerateBlock.CheckState = CheckState.Unchecked
+        form.CbGenerateBlock.CheckState = CheckState.Checked
+        Assert.Equal(5, Generate(form).Length)
 
         ' The image has gone since it was dropped.
         File.Delete(image)
