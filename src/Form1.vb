@@ -13,7 +13,7 @@ Public Class Form1
     Private Const ExeFileName As String = "magickey.exe"
 
 
-    ' Neu: Variable zum Speichern des Pfades des vom Benutzer ausgewählten Bildes
+    ' Variable zum Speichern des Pfades des vom Benutzer ausgewählten Bildes
     Private lastImagePath As String
     Private processedImageBitmap As Bitmap
     Private DesiredLength As Integer = 0
@@ -24,7 +24,7 @@ Public Class Form1
     ' Flag, um sicherzustellen, dass die Prüfung nur einmal beim Start oder nach einer manuellen Option ausgeführt wird
     Private updateCheckCompleted As Boolean = False
 
-    ' Neu: Deklarieren des Progress-Forms
+    ' Deklarieren des Progress-Forms
     Private updateProgressWindow As UpdateProgressForm
     Private downloadStartTime As DateTime
     Private NumberOfPasswordsInBlock As Integer = Settings.BlockFinal ' Variable für die Blocklänge
@@ -96,13 +96,13 @@ Public Class Form1
 
         If files.Length > 0 AndAlso IsImageFile(files(0)) Then
             Try
-                ' Neu: Den Bildpfad speichern
+                ' Den Bildpfad speichern
                 lastImagePath = files(0)
 
                 ' Für visuelles Feedback in der InfoLabel anzeigen
                 InfoLabel.Text = "Bild geladen: " & Path.GetFileName(lastImagePath)
 
-                ' Neu: Bild laden und für die Testbereich vorbereiten
+                ' Bild laden und für den Testbereich vorbereiten
                 Dim newProcessedBitmap As Bitmap
                 Using originalImage As Image = Image.FromFile(lastImagePath)
                     ' Fester Zielbereich von 256x256 Pixel
@@ -462,7 +462,7 @@ Public Class Form1
     End Sub
 
 
-    ' Neue Subroutine zum Herunterladen und Installieren
+    ' Subroutine zum Herunterladen und Installieren
     Private Sub DownloadAndUpdate(serverVersion As Version)
         Dim tempFilePath As String = Path.Combine(Path.GetTempPath(), ExeFileName)
         If File.Exists(tempFilePath) Then
@@ -538,7 +538,7 @@ Public Class Form1
             InfoLabel.Text = "Update erfolgreich heruntergeladen. Startet Installation..."
             ' Wir können die Version aus UserState abrufen, die wir bei DownloadFileAsync übergeben haben
             Dim serverVersion As Version = CType(e.UserState, Version)
-            PromptAndExecuteUpdate(serverVersion) ' Aufruf der neuen Sub
+            PromptAndExecuteUpdate(serverVersion)
         End If
 
         ' Ereignishandler entfernen, um Speicherlecks zu vermeiden, falls DownloadAndUpdate mehrfach aufgerufen wird
@@ -547,7 +547,7 @@ Public Class Form1
         CType(sender, WebClient).Dispose()
     End Sub
 
-    ' Neue Subroutine zum Anzeigen und Ausführen des Updates (angepasst)
+    ' Subroutine zum Anzeigen und Ausführen des Updates
     Private Sub PromptAndExecuteUpdate(newVersion As Version)
         Dim tempFilePath As String = Path.Combine(Path.GetTempPath(), ExeFileName)
         Dim currentExecutablePath As String = Application.ExecutablePath
