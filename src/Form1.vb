@@ -200,13 +200,12 @@ Public Class Form1
             Dim hashBytes As Byte() = CalculateSHA256Hash(processedBitmap)
             InfoLabel.Text = "Generiere Passwörter..."
 
-            Dim passwordLength As Integer = DesiredLength
             Dim generatedPassword As String
             If numericMode Then
-                generatedPassword = GenerateNumericPasswordFromHash(hashBytes, passwordLength)
+                generatedPassword = GenerateNumericPasswordFromHash(hashBytes, DesiredLength)
             Else
                 Dim includeSpecialChars As Boolean = True ' Default to include special characters for alphanumeric
-                generatedPassword = GenerateAlphanumericPasswordFromHash(hashBytes, passwordLength, includeSpecialChars)
+                generatedPassword = GenerateAlphanumericPasswordFromHash(hashBytes, DesiredLength, includeSpecialChars)
             End If
 
             If generatedPassword.Length < 8 Then
@@ -303,8 +302,7 @@ Public Class Form1
             ' Embed the timestamp bytes directly as grayscale values
             For Each byteValue As Byte In timestampBytes
                 If currentY >= totalRows Then Exit For
-                Dim grayscaleByte As Byte = byteValue
-                Dim embeddedColor As Color = Color.FromArgb(grayscaleByte, grayscaleByte, grayscaleByte)
+                Dim embeddedColor As Color = Color.FromArgb(byteValue, byteValue, byteValue)
                 processedBitmap.SetPixel(currentX, currentY, embeddedColor)
                 currentX += 1
                 If currentX >= maxCharsPerRow Then
@@ -392,7 +390,7 @@ Public Class Form1
     Private Sub CheckBox2_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox2.CheckedChanged
         If CheckBox2.Checked = True Then
             CheckBox1.Checked = False
-            CalcButton.Text = ("Passwörter erstellen (alphanumerisch)")
+            CalcButton.Text = "Passwörter erstellen (alphanumerisch)"
             SpecialBox1.Enabled = True
             SpecialBox2.Enabled = True
         End If
@@ -401,7 +399,7 @@ Public Class Form1
     Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
         If CheckBox1.Checked = True Then
             CheckBox2.Checked = False
-            CalcButton.Text = ("Passwörter erstellen (numerisch)")
+            CalcButton.Text = "Passwörter erstellen (numerisch)"
         End If
     End Sub
     'Button3
@@ -517,7 +515,7 @@ Public Class Form1
                     updateProgressWindow.LblSpeed.Text = $"Geschwindigkeit: {speedDisplay}"
                 End If
             End If
-            updateProgressWindow.LblStatus.Text = ($"Heruntergeladen: {e.BytesReceived / 1024:F2} KB von {e.TotalBytesToReceive / 1024:F2} KB")
+            updateProgressWindow.LblStatus.Text = $"Heruntergeladen: {e.BytesReceived / 1024:F2} KB von {e.TotalBytesToReceive / 1024:F2} KB"
         End If
     End Sub
 
@@ -649,9 +647,8 @@ Public Class Form1
         For i As Integer = 0 To Block.Items.Count - 1
             If (Block.SelectedItem.ToString() = Block.Items(i).ToString()) Then
                 Try
-                    Dim selectedLength As Integer = CInt(Block.SelectedItem.ToString)
                     ' Speichern der Blocklänge
-                    BoxLength = selectedLength
+                    BoxLength = CInt(Block.SelectedItem.ToString)
                     ' Speichern des Index und des Wertes
                     Settings.BlockLength = i
                     Settings.BlockFinal = BoxLength
